@@ -202,6 +202,7 @@ Partial Class EMIChart
     End Sub
     Protected Sub uxCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxCancel.Click
         Call Clearall()
+        Me.uxPrincipalRepaymentFrequency.SelectedValue = 71
     End Sub
     Protected Sub uxBack_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxBack.Click
         Me.uxChartMV.SetActiveView(Me.uxCharCalcView)
