@@ -139,6 +139,7 @@ Public Class PageTests
         Dim page As PageSession = ShowExample()
         Dim rows As List(Of String()) = page.GridRows()
         Assert.Null(page.Message())
+        Assert.Matches("<table[^>]*>\s*<tr>\s*<td>\s*<div id=""ctl00_CPH_HelpDesk_uxEmiChartDiv""", page.Html)
         Assert.Equal(14, rows.Count)
         Assert.Equal({"1", "01-Feb-2026", "833.33", "7958.26", "8791.59", "92041.74"}, rows(1))
         Assert.Equal("01-Jan-2027", rows(12)(1))
