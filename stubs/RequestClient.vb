@@ -63,8 +63,9 @@ Namespace MelleLio.WsHelpDesk.Proxy
                 ' The last principal clears what rounding left of the balance.
                 If instl = noOfInstl Then principal = balance
                 principal = Math.Round(principal, 2)
-                dt.Rows.Add(instl, firstDue.AddMonths((instl - 1) * monthsPerInstl), balance, Math.Round(principal + interest, 2), Math.Round(balance - principal, 2), ratePerInstl * 100, interest, principal)
+                Dim opening As Double = balance
                 balance = Math.Round(balance - principal, 2)
+                dt.Rows.Add(instl, firstDue.AddMonths((instl - 1) * monthsPerInstl), opening, Math.Round(principal + interest, 2), balance, ratePerInstl * 100, interest, principal)
             Next
             Return ds
         End Function
