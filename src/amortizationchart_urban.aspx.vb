@@ -186,9 +186,9 @@ Partial Class EMIChart
             ' stored table.
             dr = dt.NewRow
 
-            dr(7) = Val(uxLoanAmount.Text)
-            dr(6) = intInstSum
-            dr(3) = totInstSum
+            dr(2) = prinInstsum
+            dr(3) = intInstSum
+            dr(4) = totInstSum
             dt.Rows.Add(dr)
             GrdTotal.DataSource = dt
             GrdTotal.DataBind()

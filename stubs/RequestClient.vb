@@ -8,7 +8,8 @@ Namespace MelleLio.WsHelpDesk.Proxy
     Public Class RequestClient
 
         ''' <summary>
-        ''' One row per instalment, columns in the order that EMIChart.AppendTotal writes by position.
+        ''' One row per instalment, columns in the order of EMIChart.AppendTotal's own table: number, date,
+        ''' principal, interest, total, balance.
         ''' method: 87 Simple, 88 Compound, 239 Flat. Codes and dates come as text, the rate in percent.
         ''' </summary>
         Public Function GetAmortizationChart_Urban(ByVal method As String, ByVal expiryDate As String, ByVal compoundingFrequency As String, ByVal installmentFrequency As String, ByVal loanAmount As Double, ByVal disbursementDate As String, ByVal firstInstallmentDate As String, ByVal period As Double, ByVal interestRate As String) As DataSet
@@ -42,7 +43,7 @@ Namespace MelleLio.WsHelpDesk.Proxy
             Dim dt As DataTable = ds.Tables.Add()
             dt.Columns.Add("Install.No.", GetType(Integer))
             dt.Columns.Add("Expected Date", GetType(DateTime))
-            For Each name As String In New String() {"Opening Balance", "emi", "Expected Balance", "Period Rate", "Expected Int Amuont", "PrincipalAmount"}
+            For Each name As String In New String() {"PrincipalAmount", "Expected Int Amuont", "emi", "Expected Balance"}
                 dt.Columns.Add(name, GetType(Double))
             Next
 
@@ -63,9 +64,8 @@ Namespace MelleLio.WsHelpDesk.Proxy
                 ' The last principal clears what rounding left of the balance.
                 If instl = noOfInstl Then principal = balance
                 principal = Math.Round(principal, 2)
-                Dim opening As Double = balance
                 balance = Math.Round(balance - principal, 2)
-                dt.Rows.Add(instl, firstDue.AddMonths((instl - 1) * monthsPerInstl), opening, Math.Round(principal + interest, 2), balance, ratePerInstl * 100, interest, principal)
+                dt.Rows.Add(instl, firstDue.AddMonths((instl - 1) * monthsPerInstl), principal, interest, Math.Round(principal + interest, 2), balance)
             Next
             Return ds
         End Function
