@@ -18,12 +18,11 @@ Partial Class EMIChart
     End Enum
 
     ''' <summary>
-    ''' Shared, so one copy serves every instance of the page. uxShow_Click zeroes them before Total
-    ''' adds to them.
+    ''' Each request's page has its own sums. uxShow_Click zeroes them before Total adds to them.
     ''' </summary>
-    Public Shared prinInstsum As Double = 0
-    Public Shared intInstSum As Double = 0
-    Public Shared totInstSum As Double = 0
+    Public prinInstsum As Double = 0
+    Public intInstSum As Double = 0
+    Public totInstSum As Double = 0
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' Only on first load, so posted-back entries are not overwritten.

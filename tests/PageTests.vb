@@ -1,5 +1,6 @@
 Imports System.Collections.Generic
 Imports System.Linq
+Imports System.Threading
 Imports Xunit
 
 ''' <summary>
@@ -11,16 +12,21 @@ Public Class PageTests
         Return DateTime.Parse(text).Date = Date.Today
     End Function
 
-    ''' <summary>Enters the loan of the example and clicks Show, as a user fills the form.</summary>
-    Private Shared Function ShowExample() As PageSession
+    ''' <summary>Enters the loan of the example, as a user fills the form, before Show.</summary>
+    Private Shared Function FillExample(ByVal loanAmount As String) As PageSession
         Dim page As New PageSession
         page.SetField("uxDisbursementDate$uxDate", "01-Jan-2026")
         page.SetField("uxInterestRepaymentFrequency", "71")
         page.Post(eventTarget:="uxInterestRepaymentFrequency")
-        page.SetField("uxLoanAmount", "100000")
+        page.SetField("uxLoanAmount", loanAmount)
         page.SetField("uxLoanPeriod", "12")
         page.SetField("uxInterestRate", "10")
         page.SetField("uxMethod", "88")
+        Return page
+    End Function
+
+    Private Shared Function ShowExample() As PageSession
+        Dim page As PageSession = FillExample("100000")
         page.Post("uxShow")
         Return page
     End Function
@@ -149,6 +155,21 @@ Public Class PageTests
         Assert.Equal("100000.00", rows(13)(3))
         Assert.Equal(schedule.Sum(Function(row) Double.Parse(row(4))).ToString("0.00"), rows(13)(4))
         Assert.Matches("<tr[^>]*font-weight:\s*Bold[^>]*>\s*<td[^>]*>&nbsp;</td>", page.Html)
+    End Sub
+
+    <Fact>
+    Public Sub UsersShowingAtOnceEachGetTheirOwnTotals()
+        System.Net.ServicePointManager.DefaultConnectionLimit = 16
+        Dim pages As List(Of PageSession) = Enumerable.Range(1, 16).Select(Function(i) FillExample((1000 * i).ToString())).ToList()
+        Dim users As List(Of Thread) = pages.Select(Function(page) New Thread(Sub() page.Post("uxShow"))).ToList()
+        users.ForEach(Sub(user) user.Start())
+        users.ForEach(Sub(user) user.Join())
+        For Each page As PageSession In pages
+            Dim rows As List(Of String()) = page.GridRows()
+            Dim schedule = rows.Skip(1).Take(12)
+            Assert.Equal(schedule.Sum(Function(row) Double.Parse(row(2))).ToString("0.00"), rows(13)(2))
+            Assert.Equal(schedule.Sum(Function(row) Double.Parse(row(4))).ToString("0.00"), rows(13)(4))
+        Next
     End Sub
 
     <Fact>
