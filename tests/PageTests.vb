@@ -55,8 +55,11 @@ Public Class PageTests
     End Sub
 
     <Fact>
-    Public Sub LoanAmountSetsTheExpiryDateThatStays()
+    Public Sub LoanEntriesSetTheExpiryDateThatStays()
         Dim page As New PageSession
+        page.SetField("uxLoanAmount", "4000")
+        page.Post()
+        Assert.Equal("", page.Value("uxExpiryDate$uxDate"))
         page.SetField("uxDisbursementDate$uxDate", "31-Jan-2026")
         page.SetField("uxLoanPeriod", "13")
         page.SetField("uxLoanAmount", "5000")
@@ -64,15 +67,27 @@ Public Class PageTests
         Assert.Equal("28-Feb-2027", page.Value("uxExpiryDate$uxDate"))
         page.Post(eventTarget:="uxMethod")
         Assert.Equal("28-Feb-2027", page.Value("uxExpiryDate$uxDate"))
+        page.SetField("uxLoanPeriod", "1")
+        page.Post(eventTarget:="uxLoanPeriod")
+        Assert.Equal("28-Feb-2026", page.Value("uxExpiryDate$uxDate"))
+        page.SetField("uxDisbursementDate$uxDate", "15-Mar-2026")
+        page.Post(eventTarget:="uxDisbursementDate$uxDate")
+        Assert.Equal("15-Apr-2026", page.Value("uxExpiryDate$uxDate"))
     End Sub
 
     <Fact>
     Public Sub InstallmentFrequencySetsTheFirstInstallmentDate()
         Dim page As New PageSession
+        page.SetField("uxInterestRepaymentFrequency", "72")
+        page.Post(eventTarget:="uxInterestRepaymentFrequency")
+        Assert.True(IsToday(page.Value("uxFirstInstallmentDate$uxDate")))
         page.SetField("uxDisbursementDate$uxDate", "15-Mar-2026")
         page.SetField("uxInterestRepaymentFrequency", "74")
         page.Post(eventTarget:="uxInterestRepaymentFrequency")
         Assert.Equal("15-Apr-2026", page.Value("uxFirstInstallmentDate$uxDate"))
+        page.SetField("uxDisbursementDate$uxDate", "10-May-2026")
+        page.Post(eventTarget:="uxDisbursementDate$uxDate")
+        Assert.Equal("10-Jun-2026", page.Value("uxFirstInstallmentDate$uxDate"))
     End Sub
 
     <Fact>

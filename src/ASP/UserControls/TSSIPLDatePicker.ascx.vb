@@ -13,6 +13,15 @@ Namespace ASP
 
         Protected WithEvents uxDate As TextBox
 
+        ''' <summary>
+        ''' Raised on a postback whose date text differs from the last one.
+        ''' </summary>
+        Public Event TextChanged As EventHandler
+
+        Private Sub uxDate_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles uxDate.TextChanged
+            RaiseEvent TextChanged(Me, e)
+        End Sub
+
         <System.Diagnostics.DebuggerNonUserCode()>
         Public Sub New()
             Me.AppRelativeVirtualPath = "~/UserControls/TSSIPLDatePicker.ascx"
