@@ -143,8 +143,8 @@ Partial Class EMIChart
 
             Dim rowcount As Integer
 
-            ' Cells 2, 3 and 4 must each hold numeric text. A failed conversion stops the loop,
-            ' and the sums then cover only the earlier rows.
+            ' Cells 2, 3 and 4 must each hold numeric text. A failed conversion stops the loop and
+            ' is thrown on, so no totals row is built from the earlier rows alone.
             For rowcount = 0 To uxAmortizationChartGrid.Rows.Count - 1
                 'Principal
                 prinInstl = uxAmortizationChartGrid.Rows(rowcount).Cells(3).Text
@@ -159,6 +159,7 @@ Partial Class EMIChart
 
         Catch ex As Exception
             Pelravia.UserControls.MessageBox.Show(ex.Message)
+            Throw
         End Try
     End Sub
     Sub AppendTotal()
