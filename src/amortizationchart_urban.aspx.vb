@@ -230,20 +230,20 @@ Partial Class EMIChart
 
         Try
             Select Case PrinRF
-                Case 1008
+                Case ePeriodicFrequencyNew.Monthly
 
                     NoOfInstl = Period
                     FirstPrinInstDate = DateAdd(DateInterval.Month, 1, DateValue(Me.uxDisbursementDate.Text))
-                Case 1010
+                Case ePeriodicFrequencyNew.Quarterly
                     ' CInt rounds to the nearest whole number, with halves going to the even one.
                     ' For example, 10 months quarterly gives 3.33, so 3, and 15 months semi-yearly
                     ' gives 2.5, so 2.
                     NoOfInstl = CInt(Period / 3)
                     FirstPrinInstDate = DateAdd(DateInterval.Month, 3, DateValue(Me.uxDisbursementDate.Text))
-                Case 1013
+                Case ePeriodicFrequencyNew.Semi_Yearly
                     NoOfInstl = CInt(Period / 6)
                     FirstPrinInstDate = DateAdd(DateInterval.Month, 6, DateValue(Me.uxDisbursementDate.Text))
-                Case 1019
+                Case ePeriodicFrequencyNew.Yearly
                     NoOfInstl = CInt(Period / 12)
                     FirstPrinInstDate = DateAdd(DateInterval.Month, 12, DateValue(Me.uxDisbursementDate.Text))
                 ' Codes other than the four frequencies give one instalment per period unit, due
