@@ -109,12 +109,12 @@ Partial Class EMIChart
             ' The grid is emptied first, so an empty result shows no rows from the previous run.
             Me.uxAmortizationChartGrid.DataSource = Nothing
             Me.uxAmortizationChartGrid.DataBind()
-            Dim ds As New DataSet
+            Dim ds As DataSet
             Dim helpDeskProxy As New MelleLio.WsHelpDesk.Proxy.RequestClient
 
             ' Dates are sent as dd-MMM-yyyy text and the rate is sent with two decimals, so "7.5"
             ' becomes "7.50".
-            ds = helpDeskProxy.GetAmortizationChart_Urban(Me.uxMethod.SelectedValue, Me.uxExpiryDate.Text, Me.uxPrincipalRepaymentFrequency.SelectedValue, Me.uxInterestRepaymentFrequency.SelectedValue, Val(uxLoanAmount.Text), DateTime.Parse(Me.uxDisbursementDate.Text).ToString("dd-MMM-yyyy"), DateTime.Parse(Me.uxFirstInstallmentDate.Text).ToString("dd-MMM-yyyy"), Val(uxLoanPeriod.Text), Double.Parse(Val(Me.uxInterestRate.Text).ToString()).ToString("#0.00"))
+            ds = helpDeskProxy.GetAmortizationChart_Urban(Me.uxMethod.SelectedValue, Me.uxExpiryDate.Text, Me.uxPrincipalRepaymentFrequency.SelectedValue, Me.uxInterestRepaymentFrequency.SelectedValue, Val(uxLoanAmount.Text), DateTime.Parse(Me.uxDisbursementDate.Text).ToString("dd-MMM-yyyy"), DateTime.Parse(Me.uxFirstInstallmentDate.Text).ToString("dd-MMM-yyyy"), Val(uxLoanPeriod.Text), Val(Me.uxInterestRate.Text).ToString("#0.00"))
             If ds.Tables(0).Rows.Count > 0 Then
                 Me.uxAmortizationChartGrid.DataSource = ds
                 Me.uxAmortizationChartGrid.DataBind()
