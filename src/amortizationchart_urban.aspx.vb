@@ -166,7 +166,6 @@ Partial Class EMIChart
         Try
             Dim dt As New DataTable
             Dim dr As DataRow
-            Dim GrdTotal As GridView = uxAmortizationChartGrid
             If Not (ViewState("Totalvalue") Is Nothing) Then
                 dt = CType(ViewState("Totalvalue"), DataTable)
             Else
@@ -190,9 +189,8 @@ Partial Class EMIChart
             dr(3) = intInstSum
             dr(4) = totInstSum
             dt.Rows.Add(dr)
-            GrdTotal.DataSource = dt
-            GrdTotal.DataBind()
-            GrdTotal = Nothing
+            uxAmortizationChartGrid.DataSource = dt
+            uxAmortizationChartGrid.DataBind()
             ' The totals row was added last, so it is the grid's last row.
             uxAmortizationChartGrid.Rows(uxAmortizationChartGrid.Rows.Count - 1).Style.Add(HtmlTextWriterStyle.FontWeight, "Bold")
         Catch ex As Exception
