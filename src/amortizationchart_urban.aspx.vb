@@ -271,7 +271,7 @@ Partial Class EMIChart
         End Try
     End Function
     Protected Sub uxLoanAmount_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxLoanAmount.TextChanged, uxLoanPeriod.TextChanged, uxDisbursementDate.TextChanged
-        If Me.uxDisbursementDate.HasValue Then Me.uxExpiryDate.Text() = GetExpiryDate().ToString("dd-MMM-yyyy")
+        If Me.uxDisbursementDate.HasValue Then Me.uxExpiryDate.Text = GetExpiryDate().ToString("dd-MMM-yyyy")
     End Sub
     Private Function GetFirstPrincipalDueDate() As Date
         Dim FirstPrincipalDueDate As Date
@@ -285,6 +285,6 @@ Partial Class EMIChart
 
     End Function
     Protected Sub uxInterestRepaymentFrequency_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles uxInterestRepaymentFrequency.SelectedIndexChanged, uxDisbursementDate.TextChanged
-        If Me.uxDisbursementDate.HasValue Then Me.uxFirstInstallmentDate.Text() = GetFirstPrincipalDueDate().ToString("dd-MMM-yyyy")
+        If Me.uxDisbursementDate.HasValue Then Me.uxFirstInstallmentDate.Text = GetFirstPrincipalDueDate().ToString("dd-MMM-yyyy")
     End Sub
 End Class
